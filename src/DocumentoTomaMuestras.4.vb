@@ -287,7 +287,8 @@ Partial Public Class DocumentoTomaMuestras
     End Function
 
     Private Function ArchivosActualizaLista() As Boolean
-
+        UcArchivos1.agregarArchivos(gobjEJBDocumento.relacion_Archivos)
+        Return True
     End Function
 
     Private Function validaExistenciaDeDocumento() As Boolean
@@ -451,6 +452,7 @@ Partial Public Class DocumentoTomaMuestras
         '###########################################
 
         '================ catalogos 
+        If Me.DS_Auxiliar1.Tables.Contains("RECINTOS") Then Me.DS_Auxiliar1.Tables("RECINTOS").Clear()
         Me.DS_Auxiliar1.ReadXml(Application.StartupPath & "\catalogos\recintos.xml")
         ' Both catalogues load into the same dataset, so each binding picks its table by
         ' DataMember. Each XML file must contain a table with exactly that name.
@@ -461,6 +463,7 @@ Partial Public Class DocumentoTomaMuestras
 
         ' The second ReadXml adds its table next to RECINTOS. The order matters only in that each
         ' DataMember is set after its table exists.
+        If Me.DS_Auxiliar1.Tables.Contains("TIPO_UNIDADES") Then Me.DS_Auxiliar1.Tables("TIPO_UNIDADES").Clear()
         Me.DS_Auxiliar1.ReadXml(Application.StartupPath & "\catalogos\tipo_unidades.xml")
         Me.unidadMedidaBinding.ResetBindings(False)
         Me.unidadMedidaBinding.DataMember = "TIPO_UNIDADES"

@@ -185,7 +185,7 @@ Partial Public Class DocumentoTomaMuestras
     End Sub
     Private Sub gridRelacionEquipo_Error_1(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.ErrorEventArgs) Handles gridRelacionEquipo.Error
         If e.ErrorType = Infragistics.Win.UltraWinGrid.ErrorType.Data Then
-
+            gridRelacionEquipo_Error(sender, e)
         End If
     End Sub
 #End Region
