@@ -71,6 +71,17 @@ Public Class ReglasTests
     End Sub
 
     <Fact>
+    Public Sub PedimentoDeOtroLargoSeRechazaConAviso()
+        Preparar()
+        Entrar("solicitante")
+        Dim forma As DocumentoTomaMuestras = Nueva()
+        Llenar(forma)
+        forma.gridRelacionEquipo.Rows(0).Cells("Pedimento").Value = "123456"
+        Assert.Equal({"Pedimento de 7 caracteres..."}, Mensajes)
+        Assert.Equal("1234567", forma.gridRelacionEquipo.Rows(0).Cells("Pedimento").Value)
+    End Sub
+
+    <Fact>
     Public Sub CrearDocumentoListaLosArchivosGuardados()
         Preparar()
         Entrar("solicitante")

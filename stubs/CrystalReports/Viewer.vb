@@ -25,6 +25,12 @@ Namespace CrystalDecisions.Windows.Forms
             Controls.Add(_box)
         End Sub
 
+        ''' <summary>Mono keeps a docked TextBox one line high: the box follows the viewer's size.</summary>
+        Protected Overrides Sub OnResize(e As EventArgs)
+            MyBase.OnResize(e)
+            _box.Bounds = ClientRectangle
+        End Sub
+
         ''' <summary>The report shown. Its text is made when this is set.</summary>
         Public Property ReportSource As Object
             Get

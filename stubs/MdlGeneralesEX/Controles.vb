@@ -21,10 +21,13 @@ Public Class ucVehiculos
 
     Private Function Filas() As List(Of DataRow)
         rejilla.EndEdit()
-        ' A row being typed is kept; the blank row offered for a new vehicle is not.
-        Dim actual As DataRowView = If(BindingContext Is Nothing, Nothing, TryCast(BindingContext(tabla).Current, DataRowView))
-        If actual IsNot Nothing AndAlso actual.Row.ItemArray.Any(Function(v) v.ToString <> "") Then BindingContext(tabla).EndCurrentEdit()
-        Return tabla.Select("", "", DataViewRowState.CurrentRows).ToList
+        ' A row being typed is kept; blank rows are no vehicles.
+        Dim gestor As BindingManagerBase = If(BindingContext Is Nothing, Nothing, BindingContext(tabla))
+        If gestor IsNot Nothing AndAlso gestor.Position >= 0 AndAlso gestor.Position < gestor.Count Then
+            Dim actual As DataRowView = TryCast(gestor.Current, DataRowView)
+            If actual IsNot Nothing AndAlso actual.Row.ItemArray.Any(Function(v) v.ToString <> "") Then gestor.EndCurrentEdit()
+        End If
+        Return tabla.Select("", "", DataViewRowState.CurrentRows).Where(Function(f) f.ItemArray.Any(Function(v) v.ToString <> "")).ToList
     End Function
 
     Public Function Cuantos() As Integer
