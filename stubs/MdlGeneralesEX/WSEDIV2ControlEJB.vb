@@ -90,8 +90,8 @@ Namespace WSEDIV2ControlEJB
         Public PCifrado As String
     End Class
 
+    ''' <summary>The request message type of the service; the form only creates it.</summary>
     Public Class AduanaMultipleDocumento
-        Public documento As ClsAduanaMultiple
     End Class
 
     Public Class ClsIncidencia
