@@ -81,13 +81,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
             Next
         End Sub
 
-        Public ReadOnly Property Name As String
-            Get
-                EnsureLoaded()
-                Return _name
-            End Get
-        End Property
-
         Public ReadOnly Property ReportDefinition As ReportDefinition
             Get
                 EnsureLoaded()
@@ -299,18 +292,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public ReadOnly Property Name As String Implements IParameterField.Name
             Get
                 Return _name
-            End Get
-        End Property
-
-        Public ReadOnly Property ParameterFieldName As String Implements IParameterField.ParameterFieldName
-            Get
-                Return _name
-            End Get
-        End Property
-
-        Public ReadOnly Property CurrentValue As Object Implements IParameterField.CurrentValue
-            Get
-                Return Value
             End Get
         End Property
     End Class

@@ -28,8 +28,6 @@ Namespace CrystalDecisions.Shared
     ''' <summary>A report parameter: its name and the value set for it (Nothing when unset).</summary>
     Public Interface IParameterField
         ReadOnly Property Name As String
-        ReadOnly Property ParameterFieldName As String
-        ReadOnly Property CurrentValue As Object
     End Interface
 
 End Namespace

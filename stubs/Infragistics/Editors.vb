@@ -63,23 +63,6 @@ Namespace Infragistics.Win.UltraWinEditors
             End Get
         End Property
 
-        Public Property Value As Object
-            Get
-                Dim i As Integer
-                If Text.Length = 0 Then Return Nothing
-                If Integer.TryParse(Text, NumberStyles.None, CultureInfo.InvariantCulture, i) Then Return i
-                Return Decimal.Parse(Text, CultureInfo.InvariantCulture)
-            End Get
-            Set(ByVal value As Object)
-                Dim d As Decimal
-                If Decimal.TryParse(ValueMatch.AsText(value), NumberStyles.Number, CultureInfo.InvariantCulture, d) Then
-                    Text = Decimal.Truncate(Math.Abs(d)).ToString(CultureInfo.InvariantCulture)
-                Else
-                    Text = ValueMatch.AsText(value)
-                End If
-            End Set
-        End Property
-
         Friend Shared Function OnlyDigits(ByVal text As String) As String
             Return New String(If(text, "").Where(Function(c) c >= "0"c AndAlso c <= "9"c).ToArray())
         End Function

@@ -246,7 +246,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Try
                 dr(key) = v
             Catch ex As Exception
-                RaiseEvent [Error](Me, New ErrorEventArgs(ErrorType.Data, ex.Message))
+                RaiseEvent [Error](Me, New ErrorEventArgs(ErrorType.Data))
                 RevertCell(gr, e.ColumnIndex)
             Finally
                 _pushing = False
@@ -274,7 +274,7 @@ Namespace Infragistics.Win.UltraWinGrid
                     dr(col.Name) = v
                     any = True
                 Catch ex As Exception
-                    RaiseEvent [Error](Me, New ErrorEventArgs(ErrorType.Data, ex.Message))
+                    RaiseEvent [Error](Me, New ErrorEventArgs(ErrorType.Data))
                     RevertCell(gr, col.Index)
                 End Try
             Next
@@ -350,16 +350,9 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim def As UltraGridColumn = ColumnDef(key)
             If def Is Nothing OrElse ValueMatch.IsEmpty(value) Then Return False
             Dim text As String = Convert.ToString(value, CultureInfo.InvariantCulture)
-            Dim message As String = Nothing
-            If def.MinLength > 0 AndAlso text.Length < def.MinLength Then
-                message = key & ": at least " & def.MinLength & " characters"
-            ElseIf def.MaxLength > 0 AndAlso text.Length > def.MaxLength Then
-                message = key & ": at most " & def.MaxLength & " characters"
-            ElseIf TypeOf def.EditorControl Is UltraWinEditors.UltraNumericEditor AndAlso UltraWinEditors.UltraNumericEditor.OnlyDigits(text) <> text Then
-                message = key & ": digits only"
-            End If
-            If message Is Nothing Then Return False
-            RaiseEvent [Error](Me, New ErrorEventArgs(ErrorType.Data, message))
+            If Not ((def.MinLength > 0 AndAlso text.Length < def.MinLength) OrElse (def.MaxLength > 0 AndAlso text.Length > def.MaxLength) OrElse _
+                    (TypeOf def.EditorControl Is UltraWinEditors.UltraNumericEditor AndAlso UltraWinEditors.UltraNumericEditor.OnlyDigits(text) <> text)) Then Return False
+            RaiseEvent [Error](Me, New ErrorEventArgs(ErrorType.Data))
             Return True
         End Function
 

@@ -23,12 +23,10 @@ Namespace Infragistics.Win.UltraWinGrid
     ''' <summary>Arguments of UltraGrid.Error: a value the grid refused.</summary>
     Public Class ErrorEventArgs
         Inherits EventArgs
-        Public Sub New(ByVal errorType As ErrorType, ByVal errorText As String)
+        Public Sub New(ByVal errorType As ErrorType)
             Me.ErrorType = errorType
-            Me.ErrorText = errorText
         End Sub
         Public ReadOnly Property ErrorType As ErrorType
-        Public ReadOnly Property ErrorText As String
     End Class
 
     Public Delegate Sub ErrorEventHandler(ByVal sender As Object, ByVal e As ErrorEventArgs)
@@ -145,9 +143,7 @@ Namespace Infragistics.Win.UltraWinGrid
     ''' <summary>A band: its key and its columns.</summary>
     Public Class UltraGridBand
         Public Sub New(ByVal key As String, ByVal parentIndex As Integer)
-            Me.Key = key
         End Sub
-        Public ReadOnly Property Key As String
         Public ReadOnly Property Columns As New ColumnsCollection()
         Public ReadOnly Property Override As New UltraGridOverride()
     End Class

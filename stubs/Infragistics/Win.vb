@@ -19,12 +19,10 @@ Namespace Infragistics.Win
     Public Enum DropDownStyle : [Default] : DropDown : DropDownList : End Enum
 
     ''' <summary>Margins of a stretched background image (kept only).</summary>
-    Public Structure ImageBackgroundStretchMargins
-        Public Left, Top, Right, Bottom As Integer
+    Public Class ImageBackgroundStretchMargins
         Public Sub New(ByVal left As Integer, ByVal top As Integer, ByVal right As Integer, ByVal bottom As Integer)
-            Me.Left = left : Me.Top = top : Me.Right = right : Me.Bottom = bottom
         End Sub
-    End Structure
+    End Class
 
     ''' <summary>Font settings of an appearance (kept only).</summary>
     Public Class FontData
@@ -120,9 +118,6 @@ Namespace Infragistics.Win.UltraWinDataSource
     Public Class UltraDataSource
         Inherits System.ComponentModel.Component
         Implements System.ComponentModel.ISupportInitialize
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(ByVal container As System.ComponentModel.IContainer)
             If container IsNot Nothing Then container.Add(Me)

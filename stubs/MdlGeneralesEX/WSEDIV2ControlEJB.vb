@@ -78,7 +78,6 @@ Namespace WSEDIV2ControlEJB
     End Class
 
     Public Class ClsAduanaMultipleEmpresas
-        Public nidempresa As String
     End Class
 
     Public Class ClsValidaUsuario
