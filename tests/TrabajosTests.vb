@@ -171,21 +171,35 @@ Public Class TrabajosTests
     <Fact>
     Public Sub EnlazarDocumentoDeEntrada()
         Preparar()
+        Dim nidEntrada As Integer = Guardada()
         Dim nid As Integer = Guardada()
         Dim forma As DocumentoTomaMuestras = Abrir(Enviada, enumRolesUsuario.Solicita, nid)
         forma.cmbTipoMovimiento.Value = 2
         Assert.True(forma.btnBuscarDocumento.Enabled)
         forma.btnBuscarDocumento.PerformClick()
         Assert.Equal({"No existen Documentos de Entrada"}, Mensajes)
+        Pulsar(forma, Function(b) b.tlbarBtnGrabar)
+        Assert.Equal("Debe llenar todos los campos ", Mensajes.Last)
+        Assert.Equal("Debe Seleccionar el documento de entrada", forma.errorProviderForm.GetError(forma.txtCodigoDocumentoEntrada))
 
-        Dim entrada As WSEDIV2ControlEJB.ClsDocumento = WS_WSEDIV2ControlEJB.Registros().Last.documento
-        entrada.documentoAduanaMultiple(0).tipomovimiento = "2"
-        Assert.Equal("True", WS_WSEDIV2ControlEJB.AduanaMultipleDocumento(entrada.documentoAduanaMultiple(0), "U", PAR_ClsValidaUsuario, _
-            New WSEDIV2ControlEJB.ClsCifrado With {.PCifrado = Encriptado(PAR_ControlMensajes.CifradoDocumento, CStr(nid))}))
-        AlAbrirDialogo = Sub(dialogo) dialogo.DialogResult = DialogResult.OK
+        Dim entrada As DocumentoTomaMuestras = Abrir(Enviada, enumRolesUsuario.Solicita, nidEntrada)
+        entrada.cmbTipoMovimiento.Value = 1
+        Pulsar(entrada, Function(b) b.tlbarBtnGrabar)
+        Dim listados As String() = Nothing
+        AlAbrirDialogo = Sub(dialogo)
+                             Dim lista As ListBox = dialogo.Controls.OfType(Of ListBox).Single
+                             listados = lista.Items.Cast(Of Object).Select(AddressOf lista.GetItemText).ToArray
+                             dialogo.DialogResult = DialogResult.OK
+                         End Sub
         forma.btnBuscarDocumento.PerformClick()
-        Assert.Equal(CStr(nid), forma.txtNidDocEntrada.Text)
-        Assert.Equal(entrada.codigo_de_documento, forma.txtCodigoDocumentoEntrada.Text)
+        Assert.Equal({entrada.txtCodigo.Text}, listados)
+        Assert.Equal(CStr(nidEntrada), forma.txtNidDocEntrada.Text)
+        Assert.Equal(entrada.txtCodigo.Text, forma.txtCodigoDocumentoEntrada.Text)
+        Pulsar(forma, Function(b) b.tlbarBtnGrabar)
+        Assert.Equal("Documento actualizado, No olvide Firmar", Mensajes.Last)
+        Dim abierta As DocumentoTomaMuestras = Abrir(Enviada, enumRolesUsuario.Solicita, nid)
+        Assert.Equal("Salida", abierta.cmbTipoMovimiento.Text)
+        Assert.Equal(entrada.txtCodigo.Text, abierta.txtCodigoDocumentoEntrada.Text)
     End Sub
 
     <Fact>

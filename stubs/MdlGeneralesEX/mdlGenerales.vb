@@ -108,19 +108,22 @@ Public Module mdlGenerales
 
     ''' <summary>
     ''' Searches a catalogue and lets the user pick one entry: a Collection of its nid and code, an
-    ''' empty one when there is none, Nothing when the user cancels. "EJBDocumentos" lists the
-    ''' service's requests of type pFiltro1 and movement pFiltro2.
+    ''' empty one when there is none, Nothing when the user cancels. "EJBDocumentos" lists, for a
+    ''' request of type pFiltro1 and movement pFiltro2 (Salida), the entry documents: the service's
+    ''' requests of that type that record an entry (movement Entrada 1 or Entrada-Salida 3).
     ''' </summary>
     Public Function busquedaEnCatalogo(ByVal pCatalogo As String, ByVal pOrigen As String, ByVal pFiltro1 As String, _
             ByVal pFiltro2 As String, ByVal pDataSet As String, ByVal pTipo As String, ByVal pFiltro3 As String, _
             ByVal pControl As Object, ByVal pModal As Boolean, ByVal pParametros As Object) As Microsoft.VisualBasic.Collection
         Dim resultado As New Microsoft.VisualBasic.Collection
         If pCatalogo <> "EJBDocumentos" Then Return resultado
-        Dim lista As New ListBox With {.Dock = DockStyle.Fill, .DisplayMember = "codigo_de_documento"}
+        Dim lista As New ListBox With {.Dock = DockStyle.Fill}
+        Dim documentos As New List(Of WSEDIV2ControlEJB.ClsDocumento)
         For Each registro As WSEDIV2ControlEJB.RegistroDocumento In WS_WSEDIV2ControlEJB.Registros()
             If CStr(registro.documento.tipodocumento) = pFiltro1 AndAlso registro.documento.documentoAduanaMultiple IsNot Nothing _
-               AndAlso registro.documento.documentoAduanaMultiple(0).tipomovimiento = pFiltro2 Then
-                lista.Items.Add(registro.documento)
+               AndAlso {"1", "3"}.Contains(registro.documento.documentoAduanaMultiple(0).tipomovimiento) Then
+                documentos.Add(registro.documento)
+                lista.Items.Add(registro.documento.codigo_de_documento)
             End If
         Next
         If lista.Items.Count = 0 Then Return resultado
@@ -133,7 +136,7 @@ Public Module mdlGenerales
             AddHandler lista.DoubleClick, Sub() dialogo.DialogResult = DialogResult.OK
             If dialogo.ShowDialog() <> DialogResult.OK OrElse lista.SelectedItem Is Nothing Then Return Nothing
         End Using
-        Dim elegido As WSEDIV2ControlEJB.ClsDocumento = CType(lista.SelectedItem, WSEDIV2ControlEJB.ClsDocumento)
+        Dim elegido As WSEDIV2ControlEJB.ClsDocumento = documentos(lista.SelectedIndex)
         resultado.Add(elegido.nid)
         resultado.Add(elegido.codigo_de_documento)
         Return resultado
