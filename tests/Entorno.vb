@@ -79,7 +79,7 @@ Public Module Entorno
         forma.cmbRecintos.Value = 4
         forma.DS_Auxiliar1.TomaMuestras.AddTomaMuestrasRow("Acero en rollo", "3", "L-01", "1234567", "Importadora del Norte", "Analisis de laboratorio", "2", "")
         forma.DS_Auxiliar1.TomaMuestras.AddTomaMuestrasRow("Resina", "5", "L-02", "7654321", "Plasticos del Golfo", "Clasificacion arancelaria", "3", "")
-        forma.UcVehiculos1.Vehiculos1.Tables("vehiculos").Rows.Add("ABC-1234", "Ford", "F-350", "3.5")
+        forma.UcVehiculos1.Controls.OfType(Of DataGridView).Single.Rows.Add("ABC-1234", "Ford", "F-350", "3.5")
         Dim archivo As String = Path.Combine(WS_WSEDIV2ControlEJB.Carpeta, "..", "factura-" & Guid.NewGuid.ToString("N") & ".txt")
         File.WriteAllText(archivo, "factura")
         forma.UcArchivos1.AgregarArchivo(archivo)

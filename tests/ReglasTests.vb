@@ -90,7 +90,7 @@ Public Class ReglasTests
         Dim crear As MethodInfo = GetType(DocumentoTomaMuestras).GetMethod("CrearDocumento", BindingFlags.NonPublic Or BindingFlags.Instance)
         Assert.True(CBool(crear.Invoke(forma, Nothing)))
         Assert.Equal(1, forma.UcArchivos1.Cuantos)
-        Assert.Equal(WS_WSEDIV2ControlEJB.Registros().Single.documento.relacion_Archivos(0).nombre, forma.UcArchivos1.Descripcion(0))
+        Assert.Equal(WS_WSEDIV2ControlEJB.Registros().Single.documento.relacion_Archivos(0).ruta, forma.UcArchivos1.Descripcion(0))
     End Sub
 
 End Class

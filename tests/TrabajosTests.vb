@@ -53,7 +53,7 @@ Public Class TrabajosTests
         Assert.Equal("LITRO", abierta.gridRelacionEquipo.Rows(1).Cells("UM").Text)
         Assert.Equal("ABC-1234", abierta.UcVehiculos1.Placa(0))
         Assert.Equal(1, abierta.UcArchivos1.Cuantos)
-        Assert.StartsWith("factura-", abierta.UcArchivos1.Descripcion(0))
+        Assert.StartsWith("factura-", Path.GetFileName(abierta.UcArchivos1.Descripcion(0)))
         Assert.Equal("MUESTRAS PARA LABORATORIO", abierta.txtDescripcion.Text)
         Assert.Equal(Date.Today, CDate(abierta.fechaFin.Value).Date)
 
@@ -146,6 +146,12 @@ Public Class TrabajosTests
         Assert.Equal("2", copia.nid)
         Assert.Equal(2, copia.documentoAduanaMultiple(0).aduanaMultipleMuestras.Length)
         Assert.Equal("4", copia.documentoAduanaMultiple(0).aduanaMultipleMuestras(0).nidempresa)
+        For Each vista As DocumentoTomaMuestras In {forma, Abrir(Enviada, enumRolesUsuario.Solicita, 2)}
+            Assert.Equal("ABC-1234", vista.UcVehiculos1.Controls.OfType(Of DataGridView).Single.Rows(0).Cells("placa").Value)
+            Assert.Equal(1, vista.UcArchivos1.Cuantos)
+            Assert.StartsWith("factura-", Path.GetFileName(vista.UcArchivos1.Descripcion(0)))
+        Next
+        Assert.Equal(1, WS_WSEDIV2ControlEJB.Registros().First.documento.relacion_Archivos.Length)
     End Sub
 
     <Fact>

@@ -1,11 +1,14 @@
 ' Stand-ins for the MdlGeneralesEX user controls ucVehiculos and ucArchivos, the print window
 ' FormaDeImpresion and the class clDocumento1 (the maker's library can't be had here).
 
-''' <summary>The request's vehicles: placa, marca, modelo and toneladas, typed into a grid.</summary>
+''' <summary>
+''' The request's vehicles: placa, marca, modelo and toneladas, typed into a grid. The grid holds
+''' its own rows: bound to the table, Mono's grid loses or doubles rows that are added while it shows.
+''' </summary>
 Public Class ucVehiculos
     Inherits UserControl
 
-    ''' <summary>The vehicles, in table "vehiculos", as the report's subreport reads them.</summary>
+    ''' <summary>The vehicles, in table "vehiculos", as the report's subreport reads them; it follows the grid.</summary>
     Public ReadOnly Vehiculos1 As New DataSet("Vehiculos")
     Private ReadOnly tabla As DataTable = Vehiculos1.Tables.Add("vehiculos")
     Private ReadOnly rejilla As New DataGridView With {.Dock = DockStyle.Fill, .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill}
@@ -13,21 +16,21 @@ Public Class ucVehiculos
     Public Sub New()
         For Each columna As String In New String() {"placa", "marca", "modelo", "toneladas"}
             tabla.Columns.Add(columna)
+            rejilla.Columns.Add(columna, columna)
         Next
-        rejilla.DataSource = tabla
         Controls.Add(rejilla)
         Controls.Add(New Label With {.Text = "Vehículos", .Dock = DockStyle.Top, .Height = 18})
     End Sub
 
+    ''' <summary>The grid's vehicles, copied into the table; blank rows are no vehicles.</summary>
     Private Function Filas() As List(Of DataRow)
         rejilla.EndEdit()
-        ' A row being typed is kept; blank rows are no vehicles.
-        Dim gestor As BindingManagerBase = If(BindingContext Is Nothing, Nothing, BindingContext(tabla))
-        If gestor IsNot Nothing AndAlso gestor.Position >= 0 AndAlso gestor.Position < gestor.Count Then
-            Dim actual As DataRowView = TryCast(gestor.Current, DataRowView)
-            If actual IsNot Nothing AndAlso actual.Row.ItemArray.Any(Function(v) v.ToString <> "") Then gestor.EndCurrentEdit()
-        End If
-        Return tabla.Select("", "", DataViewRowState.CurrentRows).Where(Function(f) f.ItemArray.Any(Function(v) v.ToString <> "")).ToList
+        tabla.Clear()
+        For Each fila As DataGridViewRow In rejilla.Rows
+            Dim valores As String() = fila.Cells.Cast(Of DataGridViewCell).Select(Function(c) Convert.ToString(c.Value)).ToArray
+            If Not fila.IsNewRow AndAlso valores.Any(Function(v) v <> "") Then tabla.Rows.Add(valores)
+        Next
+        Return tabla.Rows.Cast(Of DataRow).ToList
     End Function
 
     Public Function Cuantos() As Integer
@@ -52,13 +55,13 @@ Public Class ucVehiculos
 
     ''' <summary>Shows these vehicles in place of the ones listed.</summary>
     Public Sub AgregarVehiculos(ByVal pVehiculos As WSEDIV2ControlEJB.ClsAduanaMultipleVehiculos())
-        tabla.Clear()
+        rejilla.Rows.Clear()
         If pVehiculos IsNot Nothing Then
             For Each vehiculo As WSEDIV2ControlEJB.ClsAduanaMultipleVehiculos In pVehiculos
-                tabla.Rows.Add(vehiculo.placa_de_Vehiculo, vehiculo.marca_de_Vehiculo, vehiculo.modelo_de_Vehiculo, vehiculo.vehiculos_de_cargaPesada)
+                rejilla.Rows.Add(vehiculo.placa_de_Vehiculo, vehiculo.marca_de_Vehiculo, vehiculo.modelo_de_Vehiculo, vehiculo.vehiculos_de_cargaPesada)
             Next
         End If
-        tabla.AcceptChanges()
+        Filas()
     End Sub
 
     ''' <summary>Read-only: the vehicles can be seen, not changed.</summary>
@@ -75,16 +78,18 @@ Public Class ucVehiculos
     End Sub
 End Class
 
-''' <summary>The request's files: new ones added with a button, stored ones listed by name.</summary>
+''' <summary>The request's files, each by its path: new ones added with a button, stored ones where the store keeps them.</summary>
 Public Class ucArchivos
     Inherits UserControl
 
-    Private ReadOnly lista As New ListBox With {.Dock = DockStyle.Fill}
+    Private ReadOnly lista As New ListBox With {.Dock = DockStyle.Fill, .FormattingEnabled = True}
     Private ReadOnly botonAgregar As New Button With {.Text = "Agregar archivo...", .Dock = DockStyle.Top}
 
     Public Sub New()
         Controls.Add(lista)
         Controls.Add(botonAgregar)
+        ' The list shows each file by its name.
+        AddHandler lista.Format, Sub(s, e) e.Value = IO.Path.GetFileName(CStr(e.ListItem))
         AddHandler botonAgregar.Click, Sub()
                                            Using dialogo As New OpenFileDialog
                                                If dialogo.ShowDialog() = DialogResult.OK Then AgregarArchivo(dialogo.FileName)
@@ -103,7 +108,7 @@ Public Class ucArchivos
         End Get
     End Property
 
-    ''' <summary>The path of a new file, or the name of a stored one.</summary>
+    ''' <summary>The path of a new file, or of the store's copy of a stored one.</summary>
     Public ReadOnly Property Descripcion(ByVal pIndice As Integer) As String
         Get
             Return CStr(lista.Items(pIndice))
@@ -115,7 +120,7 @@ Public Class ucArchivos
         lista.Items.Clear()
         If pArchivos IsNot Nothing Then
             For Each archivo As WSEDIV2ControlEJB.ClsArchivo In pArchivos
-                lista.Items.Add(archivo.nombre)
+                lista.Items.Add(archivo.ruta)
             Next
         End If
     End Sub

@@ -40,6 +40,8 @@ Namespace WSEDIV2ControlEJB
     Public Class ClsArchivo
         Public nombre As String
         Public fecha As String
+        ''' <summary>Where the store keeps the file, so that a copy of the request can store it again.</summary>
+        Public ruta As String
     End Class
 
     Public Class ClsAduanaMultiple
@@ -266,7 +268,8 @@ Namespace WSEDIV2ControlEJB
                 Dim destino As String = Path.Combine(Carpeta, nid & "_archivos")
                 Directory.CreateDirectory(destino)
                 File.Copy(ruta, Path.Combine(destino, Path.GetFileName(ruta)), True)
-                archivos.Add(New ClsArchivo With {.nombre = Path.GetFileName(ruta), .fecha = Format(Now, "yyyy-MM-dd HH:mm:ss")})
+                archivos.Add(New ClsArchivo With {.nombre = Path.GetFileName(ruta), .fecha = Format(Now, "yyyy-MM-dd HH:mm:ss"), _
+                    .ruta = Path.Combine(destino, Path.GetFileName(ruta))})
                 registro.documento.relacion_Archivos = archivos.ToArray
                 Incidencia(registro, nidusuario, "Archivo " & Path.GetFileName(ruta))
             End If
