@@ -78,7 +78,10 @@ Public Class ucVehiculos
     End Sub
 End Class
 
-''' <summary>The request's files, each by its path: new ones added with a button, stored ones where the store keeps them.</summary>
+''' <summary>
+''' The request's files, each held by its path and shown by its name: new ones added with a
+''' button, stored ones where the store keeps them.
+''' </summary>
 Public Class ucArchivos
     Inherits UserControl
 
@@ -88,7 +91,6 @@ Public Class ucArchivos
     Public Sub New()
         Controls.Add(lista)
         Controls.Add(botonAgregar)
-        ' The list shows each file by its name.
         AddHandler lista.Format, Sub(s, e) e.Value = IO.Path.GetFileName(CStr(e.ListItem))
         AddHandler botonAgregar.Click, Sub()
                                            Using dialogo As New OpenFileDialog
