@@ -296,7 +296,7 @@ Partial Public Class DocumentoTomaMuestras
 
         validaExistenciaDeDocumento = True
 
-        If gobjEJBDocumento.nid = "" And Not gobjEJBDocumento.nid = "" Then
+        If gobjEJBDocumento.nid = "" Then
             validaExistenciaDeDocumento = False
         End If
     End Function
@@ -424,9 +424,8 @@ Partial Public Class DocumentoTomaMuestras
                     Next i
                 End If
                 ArchivosActualizaLista()
-                ' True reflects only that a nid was obtained. The service reply in miRespuesta is
-                ' not checked.
-                respuestaDeFuncionDeCreacion = True
+                ' The service's reply to the "I" tells whether the request was stored and sent.
+                respuestaDeFuncionDeCreacion = CType(miRespuesta, Boolean)
             Else
 
                 ' Without a nid the form returns to the Normal state.

@@ -73,9 +73,9 @@ Partial Public Class DocumentoTomaMuestras
                 ' its previous value.
                 cmbRecintos.Value = Convert.ToInt32(gobjEJBDocumento.documentoAduanaMultiple(0).aduanaMultipleMuestras(0).nidempresa)
                 For k = 0 To numRegistrosMuestras - 1
-                    ' Each field is converted with ToString, so one null field stops the loop and
-                    ' leaves only the rows added before it. The last column is always empty.
-                    DS_Auxiliar1.TomaMuestras.AddTomaMuestrasRow(gobjEJBDocumento.documentoAduanaMultiple(0).aduanaMultipleMuestras(k).descripcion.ToString, gobjEJBDocumento.documentoAduanaMultiple(0).aduanaMultipleMuestras(k).cantidad.ToString, gobjEJBDocumento.documentoAduanaMultiple(0).aduanaMultipleMuestras(k).lotes.ToString, gobjEJBDocumento.documentoAduanaMultiple(0).aduanaMultipleMuestras(k).pedimento.ToString, gobjEJBDocumento.documentoAduanaMultiple(0).aduanaMultipleMuestras(k).nombre_de_importador.ToString, gobjEJBDocumento.documentoAduanaMultiple(0).aduanaMultipleMuestras(k).justificacion.ToString, gobjEJBDocumento.documentoAduanaMultiple(0).aduanaMultipleMuestras(k).nidtipounidades, "")
+                    ' A field the service leaves empty (Nothing) gives an empty cell. The last
+                    ' column is always empty.
+                    DS_Auxiliar1.TomaMuestras.AddTomaMuestrasRow(gobjEJBDocumento.documentoAduanaMultiple(0).aduanaMultipleMuestras(k).descripcion, gobjEJBDocumento.documentoAduanaMultiple(0).aduanaMultipleMuestras(k).cantidad, gobjEJBDocumento.documentoAduanaMultiple(0).aduanaMultipleMuestras(k).lotes, gobjEJBDocumento.documentoAduanaMultiple(0).aduanaMultipleMuestras(k).pedimento, gobjEJBDocumento.documentoAduanaMultiple(0).aduanaMultipleMuestras(k).nombre_de_importador, gobjEJBDocumento.documentoAduanaMultiple(0).aduanaMultipleMuestras(k).justificacion, gobjEJBDocumento.documentoAduanaMultiple(0).aduanaMultipleMuestras(k).nidtipounidades, "")
                 Next
             End If
             ' Rows are accepted so that loaded data is not seen as pending edits.

@@ -93,4 +93,30 @@ Public Class ReglasTests
         Assert.Equal(WS_WSEDIV2ControlEJB.Registros().Single.documento.relacion_Archivos(0).ruta, forma.UcArchivos1.Descripcion(0))
     End Sub
 
+    <Fact>
+    Public Sub CreacionRechazadaPorElServicioNoSeDaPorCreada()
+        Preparar()
+        Entrar("solicitante")
+        Dim forma As DocumentoTomaMuestras = Nueva()
+        Llenar(forma)
+        PAR_ControlMensajes.CifradoDocumento = "otra clave"
+        Pulsar(forma, Function(b) b.tlbarBtnGrabar)
+        Assert.Equal({"Problemas al Crear el Documento, Verifique el Numero de Viaje"}, Mensajes)
+        Assert.Equal(enumEstadoDeDocumento.EnElaboracion, Estado(1))
+    End Sub
+
+    <Fact>
+    Public Sub MuestraSinMotivoNoCortaLaCarga()
+        Preparar()
+        Dim nid As Integer = Guardada()
+        Dim detalle As WSEDIV2ControlEJB.ClsAduanaMultiple = WS_WSEDIV2ControlEJB.Registros().Single.documento.documentoAduanaMultiple(0)
+        detalle.aduanaMultipleMuestras(0).justificacion = Nothing
+        Dim cifrado As New WSEDIV2ControlEJB.ClsCifrado With {.PCifrado = Encriptado(PAR_ControlMensajes.CifradoDocumento, CStr(nid))}
+        Assert.Equal("True", WS_WSEDIV2ControlEJB.AduanaMultipleDocumento(detalle, "U", PAR_ClsValidaUsuario, cifrado))
+        Dim forma As DocumentoTomaMuestras = Abrir(Enviada, enumRolesUsuario.Solicita, nid)
+        Assert.Equal(2, forma.gridRelacionEquipo.Rows.Count)
+        Assert.Equal("", forma.gridRelacionEquipo.Rows(0).Cells("Motivo").Value.ToString)
+        Assert.Equal("ABC-1234", forma.UcVehiculos1.Placa(0))
+    End Sub
+
 End Class
