@@ -218,14 +218,14 @@ Partial Public Class DocumentoTomaMuestras
             If Not ((gEstadoDocumentoActual = enumEstadoDeDocumento.Rechazado)) And Not ((gEstadoDocumentoActual = enumEstadoDeDocumento.EnElaboracion)) And Not ((gEstadoDocumentoActual = enumEstadoDeDocumento.Recuperada_de_Enviada_por_el_Informador)) Then
                 If pTipoRolDocumento = 5 Or gEstadoDocumentoActual = enumEstadoDeDocumento.Aprobada_por_Agente_Asociado Then
 
-                    Dim fechaAntual, fechaFinal As Date
+                    Dim fechaActual, fechaFinal As Date
                     ' Formatting to yyyy-MM-dd drops the time, so the comparison is by day. An end
                     ' date of today still allows printing; from the next day it is disabled.
-                    fechaAntual = Format(Date.Now, "yyyy-MM-dd")
+                    fechaActual = Format(Date.Now, "yyyy-MM-dd")
 
                     fechaFinal = Format(fechaFin.Value, "yyyy-MM-dd")
 
-                    If fechaAntual <= fechaFinal Then
+                    If fechaActual <= fechaFinal Then
 
                         BarraSuperior1.tlbarBtnImpresion.Enabled = True
                     Else
@@ -288,7 +288,7 @@ Partial Public Class DocumentoTomaMuestras
             End If
 
 
-            If Not obj Is Nothing Then
+            If Not objLlamador Is Nothing Then
                 fechaInicio.Value = Date.Today
                 fechaInicio.MinDate = Date.Today
 

@@ -143,12 +143,12 @@ Partial Public Class DocumentoTomaMuestras
         End If
     End Sub
     ''' <summary>
-    ''' On close, the object in obj is asked to rerun its query; the call is late bound because obj
-    ''' is typed Object.
+    ''' On close, the object in objLlamador is asked to rerun its query; the call is late bound
+    ''' because objLlamador is typed Object.
     ''' </summary>
-    Private Sub documentoComputo_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        If (obj IsNot Nothing) Then
-            obj.ejecutarconsulta()
+    Private Sub DocumentoTomaMuestras_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If (objLlamador IsNot Nothing) Then
+            objLlamador.ejecutarconsulta()
         End If
 
     End Sub
@@ -167,7 +167,7 @@ Partial Public Class DocumentoTomaMuestras
     ''' Opens the linked entry document in a new MDI child, in Consultado state and with no action.
     ''' The form is brought on top after Show.
     ''' </summary>
-    Private Sub txtCodigoDocumentoEntrada_MouseDoubleClick_1(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtCodigoDocumentoEntrada.MouseDoubleClick
+    Private Sub txtCodigoDocumentoEntrada_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtCodigoDocumentoEntrada.MouseDoubleClick
         If (txtCodigoDocumentoEntrada.Text.Trim.Length > 0) Then
             Dim pEditDocumento As New clDocumento1
             Dim frmDocumento As DocumentoTomaMuestras

@@ -11,7 +11,7 @@ Partial Public Class DocumentoTomaMuestras
 #Region "Metodos y funciones"
 
     Private Function ValidaCampos() As Integer Implements MFB.ValidaCampos
-        Dim lentantedocum As TimeSpan
+        Dim lapsoDeFechas As TimeSpan
         ValidaCampos = 0
 
         '##################################################
@@ -54,8 +54,8 @@ Partial Public Class DocumentoTomaMuestras
         End If
         ' TimeSpan.Days counts whole days only. A span of 5 days and 23 hours gives Days = 5 and
         ' passes; 6 days gives 6 and is rejected.
-        lentantedocum = Me.fechaFin.Value - Me.fechaInicio.Value
-        If lentantedocum.Days > 5 Then
+        lapsoDeFechas = Me.fechaFin.Value - Me.fechaInicio.Value
+        If lapsoDeFechas.Days > 5 Then
             Me.errorProviderForm.SetError(Me.fechaFin, "Solo puede solicitar permisos por máximo 5 días")
 
             ValidaCampos = 1

@@ -27,8 +27,8 @@ Partial Public Class DocumentoTomaMuestras
         Mod_mediport.PAR_ControlMensajes = New clControlMensajes  'Actualizo el componente de control de mensajes
         Mod_mediport.PAR_ControlMensajes = Mod_mediport.PAR_ControlMensajes.ActualizaControlMensajes()
 
-        ' obj keeps the caller and may be Nothing when no parent is passed.
-        obj = pParent
+        ' objLlamador keeps the caller and may be Nothing when no parent is passed.
+        objLlamador = pParent
 
         Me.Text = "Aduana Toma De Muestras"
 

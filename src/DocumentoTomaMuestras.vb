@@ -65,7 +65,7 @@ Partial Public Class DocumentoTomaMuestras
     Friend WithEvents UltraLabel1 As Infragistics.Win.Misc.UltraLabel
     Friend WithEvents txtPantente As Infragistics.Win.UltraWinEditors.UltraTextEditor
 
-    Private obj As New Object
+    Private objLlamador As New Object
     Private tipoEquipo As Integer 'Tipo de documento para la relacion equipo
     ''' <summary>
     ''' Like tipoEquipo, these are 0 until they are set. Any code that reads them before then gets
