@@ -254,7 +254,6 @@ Partial Public Class DocumentoTomaMuestras
     Sub Nuevo()
 
         gobjEJBDocumento = New MdlGeneralesEX.WSEDIV2ControlEJB.ClsDocumento
-        Dim resp As Boolean = True
 
         If validaPermisoDeCreacion(enumTipoDocumento.TomaDeMuestras) Then
 
@@ -301,12 +300,9 @@ Partial Public Class DocumentoTomaMuestras
             Me.cmbTipoMovimiento.Value = 4
             cmbTipoMovimiento.Enabled = False
 
-            resp = True
-
         Else
 
             MsgBox("El Documento no debe ser creado por miembros de API")
-            resp = False
         End If
 
         EnlazarControles()
@@ -319,7 +315,6 @@ Partial Public Class DocumentoTomaMuestras
     ''' on any failure it stays as it was.
     ''' </summary>
     Sub Aprobar()
-        Dim mensajeDeError As String = ""
         Me.Cursor = Cursors.WaitCursor
 
 
@@ -362,7 +357,7 @@ Partial Public Class DocumentoTomaMuestras
 
 
         Else
-            MsgBox("El documento debe estar completo en su información, debe llenar todos los campos" + mensajeDeError)
+            MsgBox("El documento debe estar completo en su información, debe llenar todos los campos")
 
         End If
         ' These run on every path, so controls are refreshed even after a failed step.
@@ -379,7 +374,6 @@ Partial Public Class DocumentoTomaMuestras
     ''' </summary>
     Private Sub Guardar()
 
-        Dim mensajeDeError As String = ""
         Me.Cursor = Cursors.WaitCursor
         If validaDatos() Then
 
@@ -419,7 +413,7 @@ Partial Public Class DocumentoTomaMuestras
 
             habilitaBotonesPorEstado(gEstadoDocumentoActual, pTipoRolDocumento, gTipoDocumento, gobjEJBDocumento)
         Else
-            MsgBox("Debe llenar todos los campos " + mensajeDeError)
+            MsgBox("Debe llenar todos los campos ")
         End If
         Me.Cursor = Cursors.Default
     End Sub
@@ -434,7 +428,6 @@ Partial Public Class DocumentoTomaMuestras
         Try
             EnlazarControles()
             mostrarDatos()
-            Dim resp As Boolean = True
             pTipoRolDocumento = 1
 
             If validaPermisoDeCreacion(enumTipoDocumento.TomaDeMuestras) Then
@@ -482,10 +475,8 @@ Partial Public Class DocumentoTomaMuestras
                 Me.txtReferenciaAduana.Clear()
 
                 Me.txtobservacionessupervisor.Clear()
-                resp = True
             Else
                 MsgBox("El Documento no debe ser creado por miembros de API")
-                resp = False
             End If
 
         Catch ex As Exception
@@ -499,7 +490,6 @@ Partial Public Class DocumentoTomaMuestras
 
             Dim frmAuxiliarDeFormasDeImpresion As New MdlGeneralesEX.FormaDeImpresion
             Dim CR As New CrTomaMuestras
-            Dim DS_Aux1 As New DS_Auxiliar
             Dim fila As DataRow
 
             'configuracion de papel
@@ -522,7 +512,7 @@ Partial Public Class DocumentoTomaMuestras
             DS_Auxiliar1.AcceptChanges()
 
 
-            RelacionVehiculosBindingSource.DataSource = (DS_Auxiliar1.RelacionVehiculos)
+            RelacionVehiculosBindingSource.DataSource = DS_Auxiliar1.RelacionVehiculos
 
             CR.SetDataSource(DS_Auxiliar1)
             ' The first subreport takes the vehicle data from UcVehiculos1, not DS_Auxiliar1.

@@ -16,13 +16,11 @@ Partial Public Class DocumentoTomaMuestras
     ''' </summary>
     Public Sub obtenerDocumento(ByVal nid As Integer)
         Dim k As Integer
-        Dim objAdsHelper As New WSEDIV2ControlEJB.ClsValidaUsuario
         Dim objEJBCifrado As New WSEDIV2ControlEJB.ClsCifrado
         Try
             ' The id goes to the service twice: in clear as nid, and enciphered inside
             ' objEJBCifrado.
             objEJBCifrado.PCifrado = Encriptado(PAR_ControlMensajes.CifradoDocumentoPlaneacion, CStr(nid))
-            Dim objAduanaMultiple As New WSEDIV2ControlEJB.AduanaMultipleDocumento
             ' The company and user ids are copied onto PAR_ClsValidaUsuario because that object,
             ' not PAR_ValidaUsuario, is the one passed to DocumentoConsulta.
             PAR_ClsValidaUsuario.nidempresa = PAR_ValidaUsuario.nidempresa
@@ -34,8 +32,6 @@ Partial Public Class DocumentoTomaMuestras
             fechaFin.Value = gobjEJBDocumento.documentoAduanaMultiple(0).ffinOperacion
             txtCodigo.Text = gobjEJBDocumento.codigo_de_documento
             dtpFechaDeCreacion.Value = gobjEJBDocumento.fechacreacion
-            Dim estado As enumEstadoDeDocumento
-            estado = CInt(gobjEJBDocumento.estado_documento)
             txtEstado.Text = gobjEJBDocumento.descripcion_estado_documento
             ' The three name parts are joined with single spaces, so an empty surname leaves an
             ' extra space.
@@ -102,7 +98,6 @@ Partial Public Class DocumentoTomaMuestras
     End Sub
     Private Sub buscarAgenteAduanal(ByVal pTipoManiobra As String)
         Dim pAgente As Microsoft.VisualBasic.Collection
-        pAgente = New Microsoft.VisualBasic.Collection
         pAgente = busquedaEnCatalogo("AGENTE_ADUANAL", "DS", "", "", "CATALOGOS", "", "", Nothing, True, Nothing)
     End Sub
     ''' <summary>
@@ -112,8 +107,6 @@ Partial Public Class DocumentoTomaMuestras
     ''' </summary>
     Private Sub btnBuscarDocumento_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBuscarDocumento.Click
         Dim buscarNumDocEntrada As Microsoft.VisualBasic.Collection
-
-        buscarNumDocEntrada = New Microsoft.VisualBasic.Collection
 
         buscarNumDocEntrada = busquedaEnCatalogo("EJBDocumentos", "WS", CStr(gTipoDocumento), CStr(cmbTipoMovimiento.Value), "DS_EDICONTROL", "B", "", Nothing, True, Nothing)
 
@@ -169,7 +162,6 @@ Partial Public Class DocumentoTomaMuestras
     ''' </summary>
     Private Sub txtCodigoDocumentoEntrada_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtCodigoDocumentoEntrada.MouseDoubleClick
         If (txtCodigoDocumentoEntrada.Text.Trim.Length > 0) Then
-            Dim pEditDocumento As New clDocumento1
             Dim frmDocumento As DocumentoTomaMuestras
             frmDocumento = New DocumentoTomaMuestras
             frmDocumento.MdiParent = FPrincipal

@@ -142,22 +142,14 @@ Partial Public Class DocumentoTomaMuestras
     '###################################################################################
     Private Function actualizacionDeDocumento() As Boolean Implements MFB.actualizacionDeDocumento
         ' Builds the existing document from the form and sends it with operation "U".
-        Dim datosVehi As String = "" ' cadena donde se guardan los datos concatenados de vehiculos y muestras
-        Dim textDatosVehi As String = ""
-        Dim DatosMuestras As String = ""
-        Dim textDatosMUest As String = "" '
-
-        Dim DatosDocumento As String = ""
         Dim resultadoDeTransaccion As Boolean = False
         Dim vehiculoIndice As Integer
 
         Try
 
             ' Asigancion de valores a objeto de documento de aduana multiple
-            gobjEJBDocumento.nid = gobjEJBDocumento.nid
             ' This fills element 0 in place, so the caller must already have loaded
             ' documentoAduanaMultiple(0). CrearDocumento is the path that creates that element.
-            gobjEJBDocumento.documentoAduanaMultiple(0).niddocumento = gobjEJBDocumento.nid
             gobjEJBDocumento.documentoAduanaMultiple(0).niddocumento = gobjEJBDocumento.nid
             gobjEJBDocumento.documentoAduanaMultiple(0).nidempresadestino = 9
             gobjEJBDocumento.documentoAduanaMultiple(0).finicioOperacion = Format(Me.fechaInicio.Value, "yyyy-MM-dd HH:mm:ss")
@@ -308,7 +300,6 @@ Partial Public Class DocumentoTomaMuestras
     Private Function CrearDocumento() As Boolean
 
         Dim ResultadoDeCreacionDeDocumento As Boolean = False
-        Dim insertBien As String = ""
         Dim respuestaDeFuncionDeCreacion As Boolean
         Dim indiceMu, indiceVe As Integer
         indiceVe = 0
@@ -406,7 +397,7 @@ Partial Public Class DocumentoTomaMuestras
                 ' cifrado de datos
                 objUsarioValidado.nidusuario = PAR_ValidaUsuario.nidusuario
                 objUsarioValidado.nidempresa = PAR_ValidaUsuario.nidempresa
-                miCIfrado = gobjEJBDocumento.nid.ToString()
+                miCIfrado = gobjEJBDocumento.nid
                 objSeguridad.PCifrado = Encriptado(PAR_ControlMensajes.CifradoDocumento, miCIfrado)
                 ' PAR_ClsValidaUsuario is set from the session user here, and the update path
                 ' later compares against it before storing files.

@@ -1,5 +1,5 @@
-' Stand-ins for the MdlGeneralesEX user controls ucVehiculos and ucArchivos, the print window
-' FormaDeImpresion and the class clDocumento1 (the maker's library can't be had here).
+' Stand-ins for the MdlGeneralesEX user controls ucVehiculos and ucArchivos and the print window
+' FormaDeImpresion (the maker's library can't be had here).
 
 ''' <summary>
 ''' The request's vehicles: placa, marca, modelo and toneladas, typed into a grid. The grid holds
@@ -150,8 +150,4 @@ Public Class FormaDeImpresion
         Size = New Size(800, 600)
         Controls.Add(CrystalReportViewer1)
     End Sub
-End Class
-
-''' <summary>Document editing helper of the library; the form only creates it.</summary>
-Public Class clDocumento1
 End Class

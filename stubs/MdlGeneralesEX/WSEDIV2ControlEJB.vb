@@ -91,10 +91,6 @@ Namespace WSEDIV2ControlEJB
         Public PCifrado As String
     End Class
 
-    ''' <summary>The request message type of the service; the form only creates it.</summary>
-    Public Class AduanaMultipleDocumento
-    End Class
-
     Public Class ClsIncidencia
         Public fecha As String
         Public usuario As String
