@@ -1,7 +1,6 @@
 Imports MdlGeneralesEX.Mod_valmelix
 
 Imports System.Windows.Forms
-Imports AduanaTomaMuestras.WSEixi2
 Imports MdlGeneralesEX.mdlGenerales
 
 Imports Infragistics.Win

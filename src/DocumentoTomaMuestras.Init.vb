@@ -1,7 +1,6 @@
 Imports MdlGeneralesEX
 Imports MdlGeneralesEX.mdlGenerales
 Imports MdlGeneralesEX.Mod_mediport
-Imports MdlGeneralesEX.WrkFlow
 
 Imports Infragistics
 Imports Infragistics.Win
